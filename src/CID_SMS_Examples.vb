@@ -12,45 +12,45 @@ Module CID_SMS_Examples
     Function Send_SDMF_Num(ByVal deviceid As Long, ByVal DateTime As String, ByVal CallingNum As String, _
                                                      ByVal SignalType As e_CID_SigType) As Long
 
-        Send_SDMF_Num = CID_ClearMessage()
+        Send_SDMF_Num = AI7280DRV.CID_ClearMessage()
         If Send_SDMF_Num <> 0 Then Exit Function
 
-        Send_SDMF_Num = CID_SDMF_Number(DateTime, CallingNum)
+        Send_SDMF_Num = AI7280DRV.CID_SDMF_Number(DateTime, CallingNum)
         If Send_SDMF_Num <> 0 Then Exit Function
 
-        Send_SDMF_Num = CID_Send(deviceid, SignalType)
+        Send_SDMF_Num = AI7280DRV.CID_Send(deviceid, SignalType)
         If Send_SDMF_Num <> 0 Then Exit Function
     End Function
 
     ' Function to send and SDMF Absence Message. Note DateTime is used here.
     Function Send_SDMF_Absence_withRing(ByVal deviceid As Long, ByVal DateTime As String, ByVal Reason As String) As Long
 
-        Send_SDMF_Absence_withRing = CID_ClearMessage()
+        Send_SDMF_Absence_withRing = AI7280DRV.CID_ClearMessage()
         If Send_SDMF_Absence_withRing <> 0 Then Exit Function
 
-        Send_SDMF_Absence_withRing = CID_Set_FSK(1, 1200, 1, 2200, 1200)
+        Send_SDMF_Absence_withRing = AI7280DRV.CID_Set_FSK(1, 1200, 1, 2200, 1200)
         If Send_SDMF_Absence_withRing <> 0 Then Exit Function
 
-        Send_SDMF_Absence_withRing = CID_Set_Ring(22, 60, 48, 0, 0)
+        Send_SDMF_Absence_withRing = AI7280DRV.CID_Set_Ring(22, 60, 48, 0, 0)
         If Send_SDMF_Absence_withRing <> 0 Then Exit Function
 
-        Send_SDMF_Absence_withRing = CID_Set_RingCadence(1, 2000, 4000, 1, 1, 1, 1)
+        Send_SDMF_Absence_withRing = AI7280DRV.CID_Set_RingCadence(1, 2000, 4000, 1, 1, 1, 1)
         If Send_SDMF_Absence_withRing <> 0 Then Exit Function
 
 
-        Send_SDMF_Absence_withRing = CID_Set_TimingToData(500)
+        Send_SDMF_Absence_withRing = AI7280DRV.CID_Set_TimingToData(500)
         If Send_SDMF_Absence_withRing <> 0 Then Exit Function
 
-        Send_SDMF_Absence_withRing = CID_Set_TimingToRing(3000)
+        Send_SDMF_Absence_withRing = AI7280DRV.CID_Set_TimingToRing(3000)
         If Send_SDMF_Absence_withRing <> 0 Then Exit Function
 
-        Send_SDMF_Absence_withRing = CID_Set_NumRings(3)
+        Send_SDMF_Absence_withRing = AI7280DRV.CID_Set_NumRings(3)
         If Send_SDMF_Absence_withRing <> 0 Then Exit Function
 
-        Send_SDMF_Absence_withRing = CID_SDMF_Absence(DateTime, Reason)
+        Send_SDMF_Absence_withRing = AI7280DRV.CID_SDMF_Absence(DateTime, Reason)
         If Send_SDMF_Absence_withRing <> 0 Then Exit Function
 
-        Send_SDMF_Absence_withRing = CID_Send(deviceid, 2)
+        Send_SDMF_Absence_withRing = AI7280DRV.CID_Send(deviceid, 2)
         If Send_SDMF_Absence_withRing <> 0 Then Exit Function
     End Function
 
@@ -59,32 +59,32 @@ Module CID_SMS_Examples
     ' whether "Activate" is true or false
     Function Send_SDMF_VMWI_with_LR_DTAS(ByVal deviceid As Long, ByVal Activate As Boolean) As Long
 
-        Send_SDMF_VMWI_with_LR_DTAS = CID_ClearMessage()
+        Send_SDMF_VMWI_with_LR_DTAS = AI7280DRV.CID_ClearMessage()
         If Send_SDMF_VMWI_with_LR_DTAS <> 0 Then Exit Function
 
-        Send_SDMF_VMWI_with_LR_DTAS = CID_Set_FSK(0.5, 1200, 0.5, 2200, 1200)
+        Send_SDMF_VMWI_with_LR_DTAS = AI7280DRV.CID_Set_FSK(0.5, 1200, 0.5, 2200, 1200)
         If Send_SDMF_VMWI_with_LR_DTAS <> 0 Then Exit Function
 
-        Send_SDMF_VMWI_with_LR_DTAS = CID_Set_DTAS(2130, 2750, 0.2, 0.2, 80)
+        Send_SDMF_VMWI_with_LR_DTAS = AI7280DRV.CID_Set_DTAS(2130, 2750, 0.2, 0.2, 80)
         If Send_SDMF_VMWI_with_LR_DTAS <> 0 Then Exit Function
 
-        Send_SDMF_VMWI_with_LR_DTAS = CID_Set_TimingToDTAS(700)  ' onhook to DTAS is 700ms
+        Send_SDMF_VMWI_with_LR_DTAS = AI7280DRV.CID_Set_TimingToDTAS(700)  ' onhook to DTAS is 700ms
         If Send_SDMF_VMWI_with_LR_DTAS <> 0 Then Exit Function
 
-        Send_SDMF_VMWI_with_LR_DTAS = CID_Set_TimingToData(100) ' Set LR to data to be 100ms
+        Send_SDMF_VMWI_with_LR_DTAS = AI7280DRV.CID_Set_TimingToData(100) ' Set LR to data to be 100ms
         If Send_SDMF_VMWI_with_LR_DTAS <> 0 Then Exit Function
 
-        Send_SDMF_VMWI_with_LR_DTAS = CID_Set_TimingToLineReverse(200) ' Set timing to line reversal to be 200ms
+        Send_SDMF_VMWI_with_LR_DTAS = AI7280DRV.CID_Set_TimingToLineReverse(200) ' Set timing to line reversal to be 200ms
         If Send_SDMF_VMWI_with_LR_DTAS <> 0 Then Exit Function
 
 
-        Send_SDMF_VMWI_with_LR_DTAS = CID_Set_NumRings(0)
+        Send_SDMF_VMWI_with_LR_DTAS = AI7280DRV.CID_Set_NumRings(0)
         If Send_SDMF_VMWI_with_LR_DTAS <> 0 Then Exit Function
 
-        Send_SDMF_VMWI_with_LR_DTAS = CID_SDMF_VMWI(Activate)
+        Send_SDMF_VMWI_with_LR_DTAS = AI7280DRV.CID_SDMF_VMWI(Activate)
         If Send_SDMF_VMWI_with_LR_DTAS <> 0 Then Exit Function
 
-        Send_SDMF_VMWI_with_LR_DTAS = CID_Send(deviceid, 6)
+        Send_SDMF_VMWI_with_LR_DTAS = AI7280DRV.CID_Send(deviceid, 6)
         If Send_SDMF_VMWI_with_LR_DTAS <> 0 Then Exit Function
     End Function
 
@@ -92,47 +92,47 @@ Module CID_SMS_Examples
     ' Note that DateTime, CallingNum and CallingName are used here
     Function Send_MDMF_CallingNameNum(ByVal deviceid As Long, ByVal DateTime As String, ByVal CallingNum As String, ByVal CallingName As String) As Long
 
-        Send_MDMF_CallingNameNum = CID_ClearMessage()
+        Send_MDMF_CallingNameNum = AI7280DRV.CID_ClearMessage()
         If Send_MDMF_CallingNameNum <> 0 Then Exit Function
 
-        Send_MDMF_CallingNameNum = CID_Set_FSK(1, 1300, 1, 2100, 1200)
+        Send_MDMF_CallingNameNum = AI7280DRV.CID_Set_FSK(1, 1300, 1, 2100, 1200)
         If Send_MDMF_CallingNameNum <> 0 Then Exit Function
 
-        Send_MDMF_CallingNameNum = CID_MDMF_Set_MessageType(&H80)
+        Send_MDMF_CallingNameNum = AI7280DRV.CID_MDMF_Set_MessageType(&H80)
         If Send_MDMF_CallingNameNum <> 0 Then Exit Function
 
-        Send_MDMF_CallingNameNum = CID_MDMF_Add_DateTime(DateTime)
+        Send_MDMF_CallingNameNum = AI7280DRV.CID_MDMF_Add_DateTime(DateTime)
         If Send_MDMF_CallingNameNum <> 0 Then Exit Function
 
-        Send_MDMF_CallingNameNum = CID_MDMF_Add_CallingNum(CallingNum)
+        Send_MDMF_CallingNameNum = AI7280DRV.CID_MDMF_Add_CallingNum(CallingNum)
         If Send_MDMF_CallingNameNum <> 0 Then Exit Function
 
-        Send_MDMF_CallingNameNum = CID_MDMF_Add_CallingName(CallingName)
+        Send_MDMF_CallingNameNum = AI7280DRV.CID_MDMF_Add_CallingName(CallingName)
         If Send_MDMF_CallingNameNum <> 0 Then Exit Function
 
-        Send_MDMF_CallingNameNum = CID_Set_OSI_Duration(300)  ' 300ms for OSI duration
+        Send_MDMF_CallingNameNum = AI7280DRV.CID_Set_OSI_Duration(300)  ' 300ms for OSI duration
         If Send_MDMF_CallingNameNum <> 0 Then Exit Function
 
-        Send_MDMF_CallingNameNum = CID_Set_TimingToData(500)
+        Send_MDMF_CallingNameNum = AI7280DRV.CID_Set_TimingToData(500)
         If Send_MDMF_CallingNameNum <> 0 Then Exit Function
 
-        Send_MDMF_CallingNameNum = CID_Send(deviceid, 3)
+        Send_MDMF_CallingNameNum = AI7280DRV.CID_Send(deviceid, 3)
         If Send_MDMF_CallingNameNum <> 0 Then Exit Function
     End Function
 
 
     Function Send_MDMF_MWI_BadCheckSum(ByVal deviceid As Long, ByVal Activate As Boolean) As Long
 
-        Send_MDMF_MWI_BadCheckSum = CID_ClearMessage()
+        Send_MDMF_MWI_BadCheckSum = AI7280DRV.CID_ClearMessage()
         If Send_MDMF_MWI_BadCheckSum <> 0 Then Exit Function
 
-        Send_MDMF_MWI_BadCheckSum = CID_Set_FSK(1, 1300, 1, 2100, 1200)
+        Send_MDMF_MWI_BadCheckSum = AI7280DRV.CID_Set_FSK(1, 1300, 1, 2100, 1200)
         If Send_MDMF_MWI_BadCheckSum <> 0 Then Exit Function
 
-        Send_MDMF_MWI_BadCheckSum = CID_MDMF_Set_MessageType(&H82)
+        Send_MDMF_MWI_BadCheckSum = AI7280DRV.CID_MDMF_Set_MessageType(&H82)
         If Send_MDMF_MWI_BadCheckSum <> 0 Then Exit Function
 
-        Send_MDMF_MWI_BadCheckSum = CID_MDMF_Add_VisualInd(Activate)
+        Send_MDMF_MWI_BadCheckSum = AI7280DRV.CID_MDMF_Add_VisualInd(Activate)
         If Send_MDMF_MWI_BadCheckSum <> 0 Then Exit Function
 
         ' Now get the value of the checksum for the existing message
@@ -144,10 +144,10 @@ Module CID_SMS_Examples
         Dim GoodMsg As String
         Dim Badmsg As String
         GoodMsg = ""
-        CID_Get_NumMessageBytes(NumMessageBytes)
+        AI7280DRV.CID_Get_NumMessageBytes(NumMessageBytes)
 
         For i = 1 To NumMessageBytes
-            Send_MDMF_MWI_BadCheckSum = CID_Get_MessageByte(i, CheckSumVal)
+            Send_MDMF_MWI_BadCheckSum = AI7280DRV.CID_Get_MessageByte(i, CheckSumVal)
             If Send_MDMF_MWI_BadCheckSum <> 0 Then Exit Function
 
             ' Add data to string for display purposes
@@ -155,19 +155,19 @@ Module CID_SMS_Examples
         Next
 
         ' Now get the old checksum and add 10 to it
-        Send_MDMF_MWI_BadCheckSum = CID_Get_CheckSum(CheckSumVal)
+        Send_MDMF_MWI_BadCheckSum = AI7280DRV.CID_Get_CheckSum(CheckSumVal)
         If Send_MDMF_MWI_BadCheckSum <> 0 Then Exit Function
         MsgBox("Old Checksum = " & Right("00" & Hex(CheckSumVal), 2))
         CheckSumVal = (CheckSumVal + 10) And &HFF
         MsgBox("New Checksum = " & Right("00" & Hex(CheckSumVal), 2))
 
         ' Set Bad Checksum (BadCheckSumVal = checkSumVal + 10)
-        Send_MDMF_MWI_BadCheckSum = CID_Set_CheckSum(CheckSumVal)
+        Send_MDMF_MWI_BadCheckSum = AI7280DRV.CID_Set_CheckSum(CheckSumVal)
         If Send_MDMF_MWI_BadCheckSum <> 0 Then Exit Function
 
         Badmsg = ""
         For i = 1 To NumMessageBytes
-            Send_MDMF_MWI_BadCheckSum = CID_Get_MessageByte(i, CheckSumVal)
+            Send_MDMF_MWI_BadCheckSum = AI7280DRV.CID_Get_MessageByte(i, CheckSumVal)
             If Send_MDMF_MWI_BadCheckSum <> 0 Then Exit Function
 
             Badmsg = Badmsg & Right("00" & Hex(CheckSumVal), 2)
@@ -175,7 +175,7 @@ Module CID_SMS_Examples
         Next
         MsgBox("Good Msg: " & GoodMsg & vbCrLf & "Bad Msg: " & Badmsg)
 
-        Send_MDMF_MWI_BadCheckSum = CID_Send(deviceid, 1)
+        Send_MDMF_MWI_BadCheckSum = AI7280DRV.CID_Send(deviceid, 1)
         If Send_MDMF_MWI_BadCheckSum <> 0 Then Exit Function
 
         Return Send_MDMF_MWI_BadCheckSum
@@ -188,41 +188,41 @@ Module CID_SMS_Examples
 
         Dim DataSent As Long
 
-        Send_MDMF_Absence = CID_ClearMessage()
+        Send_MDMF_Absence = AI7280DRV.CID_ClearMessage()
         If Send_MDMF_Absence <> 0 Then Exit Function
 
-        Send_MDMF_Absence = CID_Set_FSK(1, 1300, 1, 2100, 1200)
+        Send_MDMF_Absence = AI7280DRV.CID_Set_FSK(1, 1300, 1, 2100, 1200)
         If Send_MDMF_Absence <> 0 Then Exit Function
 
         ' Only MarkIdles or Flags before Sync Signal, 10 Idles or Flags after Message Checksum
         ' 1 required Mark Idle or Flag before the start of message
 
-        Send_MDMF_Absence = CID_Set_MessageFormat(180, 180, 10, 1)
+        Send_MDMF_Absence = AI7280DRV.CID_Set_MessageFormat(180, 180, 10, 1)
         If Send_MDMF_Absence <> 0 Then Exit Function
 
-        Send_MDMF_Absence = CID_MDMF_Set_MessageType(&H80)
+        Send_MDMF_Absence = AI7280DRV.CID_MDMF_Set_MessageType(&H80)
         If Send_MDMF_Absence <> 0 Then Exit Function
 
-        Send_MDMF_Absence = CID_MDMF_Add_DateTime(DateTime)
+        Send_MDMF_Absence = AI7280DRV.CID_MDMF_Add_DateTime(DateTime)
         If Send_MDMF_Absence <> 0 Then Exit Function
 
-        Send_MDMF_Absence = CID_MDMF_Add_NumAbsence(NumberReason)
+        Send_MDMF_Absence = AI7280DRV.CID_MDMF_Add_NumAbsence(NumberReason)
         If Send_MDMF_Absence <> 0 Then Exit Function
 
 
-        Send_MDMF_Absence = CID_Set_DTAS(2130, 2750, 1, 1, 80)
+        Send_MDMF_Absence = AI7280DRV.CID_Set_DTAS(2130, 2750, 1, 1, 80)
         If Send_MDMF_Absence <> 0 Then Exit Function
 
-        Send_MDMF_Absence = CID_MDMF_Add_NameAbsence(NameReason)
+        Send_MDMF_Absence = AI7280DRV.CID_MDMF_Add_NameAbsence(NameReason)
         If Send_MDMF_Absence <> 0 Then Exit Function
 
-        Send_MDMF_Absence = CID_Set_ACKDetector(500, "AD", 0.02, 2)
+        Send_MDMF_Absence = AI7280DRV.CID_Set_ACKDetector(500, "AD", 0.02, 2)
         If Send_MDMF_Absence <> 0 Then Exit Function
 
-        Send_MDMF_Absence = CID_Set_TimingToData(250)
+        Send_MDMF_Absence = AI7280DRV.CID_Set_TimingToData(250)
         If Send_MDMF_Absence <> 0 Then Exit Function
 
-        Send_MDMF_Absence = CID_Send(deviceid, 8, DataSent)
+        Send_MDMF_Absence = AI7280DRV.CID_Send(deviceid, 8, DataSent)
         If Send_MDMF_Absence <> 0 Then Exit Function
 
         If DataSent <> 0 Then
@@ -241,7 +241,7 @@ Module CID_SMS_Examples
         Dim SilenceTime As Single
         ACKKey = Space(1)
 
-        Send_MDMF_Absence = CID_Get_ACK_Info(ACKKey, ACKFreq1, ACKLevel1, ACKFreq2, ACKLevel2, BurstTime, SilenceTime)
+        Send_MDMF_Absence = AI7280DRV.CID_Get_ACK_Info(ACKKey, ACKFreq1, ACKLevel1, ACKFreq2, ACKLevel2, BurstTime, SilenceTime)
         If Send_MDMF_Absence <> 0 Then Exit Function
 
         If Len(ACKKey) > 0 And ACKKey <> " " Then
@@ -258,38 +258,38 @@ Module CID_SMS_Examples
     ' Function to send the DTMF Caller ID
     Function Send_DTMF_CallerID(ByVal deviceid As Long) As Long
 
-        Send_DTMF_CallerID = CID_ClearMessage()
+        Send_DTMF_CallerID = AI7280DRV.CID_ClearMessage()
         If Send_DTMF_CallerID <> 0 Then Exit Function
 
-        Send_DTMF_CallerID = CID_Set_RPAS(100, 80, 48, 300, 0, 0)
+        Send_DTMF_CallerID = AI7280DRV.CID_Set_RPAS(100, 80, 48, 300, 0, 0)
         If Send_DTMF_CallerID <> 0 Then Exit Function
 
-        Send_DTMF_CallerID = CID_Set_Ring(22, 60, 48, 0, 0)
+        Send_DTMF_CallerID = AI7280DRV.CID_Set_Ring(22, 60, 48, 0, 0)
         If Send_DTMF_CallerID <> 0 Then Exit Function
 
-        Send_DTMF_CallerID = CID_Set_NumRings(2)
+        Send_DTMF_CallerID = AI7280DRV.CID_Set_NumRings(2)
         If Send_DTMF_CallerID <> 0 Then Exit Function
 
-        Send_DTMF_CallerID = CID_Set_RingCadence(1, 2000, 4000, 1, 1, 1, 1)
+        Send_DTMF_CallerID = AI7280DRV.CID_Set_RingCadence(1, 2000, 4000, 1, 1, 1, 1)
         If Send_DTMF_CallerID <> 0 Then Exit Function
 
-        Send_DTMF_CallerID = CID_Set_DTMF(1, 1, 75, 75, 0)
+        Send_DTMF_CallerID = AI7280DRV.CID_Set_DTMF(1, 1, 75, 75, 0)
         If Send_DTMF_CallerID <> 0 Then Exit Function
 
         ' set DTMF StopCode to C
-        Send_DTMF_CallerID = CID_DTMF_Set_StopCode("C")
+        Send_DTMF_CallerID = AI7280DRV.CID_DTMF_Set_StopCode("C")
         If Send_DTMF_CallerID <> 0 Then Exit Function
 
-        Send_DTMF_CallerID = CID_DTMF_AddParameter("A", "5550123")
+        Send_DTMF_CallerID = AI7280DRV.CID_DTMF_AddParameter("A", "5550123")
         If Send_DTMF_CallerID <> 0 Then Exit Function
 
-        Send_DTMF_CallerID = CID_Set_TimingToData(500)
+        Send_DTMF_CallerID = AI7280DRV.CID_Set_TimingToData(500)
         If Send_DTMF_CallerID <> 0 Then Exit Function
 
-        Send_DTMF_CallerID = CID_Set_TimingToRing(800)
+        Send_DTMF_CallerID = AI7280DRV.CID_Set_TimingToRing(800)
         If Send_DTMF_CallerID <> 0 Then Exit Function
 
-        Send_DTMF_CallerID = CID_Send(deviceid, 7)
+        Send_DTMF_CallerID = AI7280DRV.CID_Send(deviceid, 7)
         If Send_DTMF_CallerID <> 0 Then Exit Function
 
     End Function
@@ -319,55 +319,55 @@ Module CID_SMS_Examples
         Dim EstablishMessage() As Byte
 
         ' To set up DTMF Receiver constantly running, call the following function
-        Execute_Standard_SMS_Sequence = CID_Set_RPAS(100, 80, 48, 300, 0, 0)
+        Execute_Standard_SMS_Sequence = AI7280DRV.CID_Set_RPAS(100, 80, 48, 300, 0, 0)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         ' This means no ring is transmitted in response to a CID_Send function
-        Execute_Standard_SMS_Sequence = CID_Set_NumRings(0)
+        Execute_Standard_SMS_Sequence = AI7280DRV.CID_Set_NumRings(0)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         ' This says that if we're sending a Caller ID message we'll be doing MDMF style
-        Execute_Standard_SMS_Sequence = CID_ClearMessage()
+        Execute_Standard_SMS_Sequence = AI7280DRV.CID_ClearMessage()
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
-        Execute_Standard_SMS_Sequence = CID_Set_FSK(1, 1300, 1, 2100, 1200)
+        Execute_Standard_SMS_Sequence = AI7280DRV.CID_Set_FSK(1, 1300, 1, 2100, 1200)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
-        Execute_Standard_SMS_Sequence = CID_MDMF_Set_MessageType(&H80)    ' set message type to MDMF
+        Execute_Standard_SMS_Sequence = AI7280DRV.CID_MDMF_Set_MessageType(&H80)    ' set message type to MDMF
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
-        Execute_Standard_SMS_Sequence = CID_MDMF_Add_DateTime(DateTime)   ' add date/time to message
+        Execute_Standard_SMS_Sequence = AI7280DRV.CID_MDMF_Add_DateTime(DateTime)   ' add date/time to message
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
-        Execute_Standard_SMS_Sequence = CID_MDMF_Add_CallingNum(CallingNum) ' add number to message
+        Execute_Standard_SMS_Sequence = AI7280DRV.CID_MDMF_Add_CallingNum(CallingNum) ' add number to message
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         ' Wait 200ms after CID_Send before sending V.23 tones
-        Execute_Standard_SMS_Sequence = CID_Set_TimingToData(200)
+        Execute_Standard_SMS_Sequence = AI7280DRV.CID_Set_TimingToData(200)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         ' Now set up the SMS Protocol
-        Execute_Standard_SMS_Sequence = SMS_Reset_Timer(deviceid)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Reset_Timer(deviceid)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
-        Execute_Standard_SMS_Sequence = SMS_Set_RXProtocol(1)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Set_RXProtocol(1)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
-        Execute_Standard_SMS_Sequence = SMS_Set_TXMessageFormat(0, 80, 10, 1)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Set_TXMessageFormat(0, 80, 10, 1)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
-        Execute_Standard_SMS_Sequence = SMS_Set_FSK(1, 1300, 1, 2100, 1200)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Set_FSK(1, 1300, 1, 2100, 1200)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
-        Execute_Standard_SMS_Sequence = SMS_Set_MinFSKLevel(0.08)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Set_MinFSKLevel(0.08)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         ' Now send the Calling Num and sequence
-        Execute_Standard_SMS_Sequence = CID_Send(deviceid, 7)
+        Execute_Standard_SMS_Sequence = AI7280DRV.CID_Send(deviceid, 7)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         ' Wait for the phone to go off hook
-        Execute_Standard_SMS_Sequence = Wait_For_HookState(deviceid, 3000, 1, FoundOffHook)
+        Execute_Standard_SMS_Sequence = AI7280DRV.Wait_For_HookState(deviceid, 3000, 1, FoundOffHook)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         If FoundOffHook = 0 Then
@@ -376,7 +376,7 @@ Module CID_SMS_Examples
         End If
 
         ' Now receive some data (Do we get an Establish Message)
-        Execute_Standard_SMS_Sequence = SMS_Receive(deviceid, 5000, 1, PhoneOffHook, ErrorCode)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Receive(deviceid, 5000, 1, PhoneOffHook, ErrorCode)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         If PhoneOffHook = 0 Then
@@ -385,7 +385,7 @@ Module CID_SMS_Examples
         End If
 
         ' Info about the Data Message
-        Execute_Standard_SMS_Sequence = SMS_Get_RXMessageInfo(deviceid, MessageFormat, MsgLength, MessageType, fFSKCenter, fFSKHigh, fFSKLow)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Get_RXMessageInfo(deviceid, MessageFormat, MsgLength, MessageType, fFSKCenter, fFSKHigh, fFSKLow)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
         If MsgLength < 3 Then
             MsgBox("Fewer than three bytes in Establish message, aborting")
@@ -399,7 +399,7 @@ Module CID_SMS_Examples
             ReDim Data(0)
         End If
 
-        Execute_Standard_SMS_Sequence = SMS_Get_RXData(deviceid, DataType, MessageID, SiParam, RxDataType, MoreDataFollows, Data(0), MessageType, 0)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Get_RXData(deviceid, DataType, MessageID, SiParam, RxDataType, MoreDataFollows, Data(0), MessageType, 0)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         If DataType <> &H93 Or RxDataType = 0 Or MoreDataFollows <> 0 Then
@@ -445,15 +445,15 @@ Module CID_SMS_Examples
         EstablishMessage(28) = CByte(3 * 16 + 9)          ' (57)  Target ID parameter 5 CO phone num dig 7 8
         EstablishMessage(29) = CByte(0 * 16 + 4)          ' 4     Target ID parameter 5 CO phone num dig 9 10
 
-        Execute_Standard_SMS_Sequence = SMS_Set_TXMessage(&H91, EstablishMessage(0), UBound(EstablishMessage) + 1)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Set_TXMessage(&H91, EstablishMessage(0), UBound(EstablishMessage) + 1)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         ' Send message, wait 200ms for turnaround and always leave line in On-hook state
-        Execute_Standard_SMS_Sequence = SMS_Send(deviceid, 200, 1)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Send(deviceid, 200, 1)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         ' Now receive some data (Do we get an ACK Message)
-        Execute_Standard_SMS_Sequence = SMS_Receive(deviceid, 5000, 1, PhoneOffHook, ErrorCode)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Receive(deviceid, 5000, 1, PhoneOffHook, ErrorCode)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         If PhoneOffHook = 0 Then
@@ -462,7 +462,7 @@ Module CID_SMS_Examples
         End If
 
         ' Info about the Data Message
-        Execute_Standard_SMS_Sequence = SMS_Get_RXMessageInfo(deviceid, MessageFormat, MsgLength, MessageType, fFSKCenter, fFSKHigh, fFSKLow)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Get_RXMessageInfo(deviceid, MessageFormat, MsgLength, MessageType, fFSKCenter, fFSKHigh, fFSKLow)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
         If MsgLength < 3 Then
             MsgBox("Fewer than three bytes in ACK message, aborting")
@@ -476,7 +476,7 @@ Module CID_SMS_Examples
             ReDim Data(0)
         End If
 
-        Execute_Standard_SMS_Sequence = SMS_Get_RXData(deviceid, DataType, MessageID, SiParam, RxDataType, MoreDataFollows, Data(0), MessageType)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Get_RXData(deviceid, DataType, MessageID, SiParam, RxDataType, MoreDataFollows, Data(0), MessageType)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         ' See if we got an ACK back
@@ -487,11 +487,11 @@ Module CID_SMS_Examples
 
         ' Let's send an empty Data message.
         ReDim EstablishMessage(0)
-        Execute_Standard_SMS_Sequence = SMS_Set_TXMessage(&H94, EstablishMessage(0), 0)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Set_TXMessage(&H94, EstablishMessage(0), 0)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         ' 300ms pause after previous message and leave line in On-hook state
-        Execute_Standard_SMS_Sequence = SMS_Send(deviceid, 300, 1)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Send(deviceid, 300, 1)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
 
@@ -710,39 +710,39 @@ Module CID_SMS_Examples
         Opcodes = Opcodes & "TIN0HN111TGN10021HN112TGN10020HN113TGN10022HN115TIN1HN111TIN0VN6TIN250VN6WVN6TIN0HN111ZS0X3TIN0HN111TGN10018HN112TGN10017HN113TGN10019HN115TIN1HN111TIN0VN6TIN2000VN6WVN6TIN0HN111TIN0VN6TIN1VN6WVN6"
         Opcodes = Opcodes & "ZS0"
 
-        Run_GlobalProgramOn7280 = Set_TelIntFeed(deviceid, 55, 26, 0)
+        Run_GlobalProgramOn7280 = AI7280DRV.Set_TelIntFeed(deviceid, 55, 26, 0)
         If Run_GlobalProgramOn7280 <> 0 Then Exit Function
-        Waitms(500)
-        Run_GlobalProgramOn7280 = Set_TelIntDisconnect(deviceid, 1)
+        AI7280DRV.Waitms(500)
+        Run_GlobalProgramOn7280 = AI7280DRV.Set_TelIntDisconnect(deviceid, 1)
         If Run_GlobalProgramOn7280 <> 0 Then Exit Function
-        Waitms(300)
-        Run_GlobalProgramOn7280 = Set_TelIntDisconnect(deviceid, 0)
+        AI7280DRV.Waitms(300)
+        Run_GlobalProgramOn7280 = AI7280DRV.Set_TelIntDisconnect(deviceid, 0)
         If Run_GlobalProgramOn7280 <> 0 Then Exit Function
-        Waitms(200)
+        AI7280DRV.Waitms(200)
 
-        Run_GlobalProgramOn7280 = Run_GlobalProgram(deviceid, 2, Opcodes)
+        Run_GlobalProgramOn7280 = AI7280DRV.Run_GlobalProgram(deviceid, 2, Opcodes)
         If Run_GlobalProgramOn7280 <> 0 Then Exit Function
 
         ' Wait for thing to end
-        Run_GlobalProgramOn7280 = Get_GlobalProgramStatus(deviceid, 2, ProgStatus)
+        Run_GlobalProgramOn7280 = AI7280DRV.Get_GlobalProgramStatus(deviceid, 2, ProgStatus)
         If Run_GlobalProgramOn7280 <> 0 Then Exit Function
 
         Do While ProgStatus <> 0
-            Run_GlobalProgramOn7280 = Get_GlobalProgramStatus(deviceid, 2, ProgStatus)
+            Run_GlobalProgramOn7280 = AI7280DRV.Get_GlobalProgramStatus(deviceid, 2, ProgStatus)
             If Run_GlobalProgramOn7280 <> 0 Then Exit Function
-            Waitms(400)
+            AI7280DRV.Waitms(400)
         Loop
 
-        Run_GlobalProgramOn7280 = Halt_GlobalProgram(deviceid)
+        Run_GlobalProgramOn7280 = AI7280DRV.Halt_GlobalProgram(deviceid)
         If Run_GlobalProgramOn7280 <> 0 Then Exit Function
 
-        Run_GlobalProgramOn7280 = Set_TelIntDisconnect(deviceid, 1)
+        Run_GlobalProgramOn7280 = AI7280DRV.Set_TelIntDisconnect(deviceid, 1)
         If Run_GlobalProgramOn7280 <> 0 Then Exit Function
-        Waitms(200)
-        Run_GlobalProgramOn7280 = Set_TelIntDisconnect(deviceid, 0)
+        AI7280DRV.Waitms(200)
+        Run_GlobalProgramOn7280 = AI7280DRV.Set_TelIntDisconnect(deviceid, 0)
         If Run_GlobalProgramOn7280 <> 0 Then Exit Function
-        Waitms(200)
-        Run_GlobalProgramOn7280 = Set_TelIntFeed(deviceid, 48, 26, 0)
+        AI7280DRV.Waitms(200)
+        Run_GlobalProgramOn7280 = AI7280DRV.Set_TelIntFeed(deviceid, 48, 26, 0)
         If Run_GlobalProgramOn7280 <> 0 Then Exit Function
     End Function
 End Module
