@@ -321,7 +321,7 @@ int CID_DTMF_AddParameter(const char *start_code, const char *param)
 int CID_Send(int deviceid, int signal_type, int *data_sent)
 {
     int err = check_device(deviceid), sent = 1;
-    char text[3 * MAX_MSG];
+    char text[3 * MAX_MSG + 1];
     event *e;
     if (err) return err;
     if (signal_type < 0 || signal_type > 9) return ERR_SIGNAL_TYPE;
@@ -371,7 +371,7 @@ int SMS_Set_TXMessage(int type, const unsigned char *tl_data, int count)
 int SMS_Send(int deviceid, float delay, int wait)
 {
     int err = check_device(deviceid);
-    char text[3 * MAX_MSG];
+    char text[3 * MAX_MSG + 1];
     (void)delay; (void)wait;
     if (err) return err;
     if (!sms_tx.count) return ERR_EMPTY;
