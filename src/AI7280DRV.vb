@@ -266,7 +266,7 @@ Module AI7280DRV
 	Public Declare Function Send_DTMF Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal Symb As String, ByVal Wait As Integer) As Integer
 	Public Declare Function Stop_DTMF Lib "Ai7280drv.dll" (ByVal deviceid As Integer) As Integer
 	Public Declare Function Get_DTMFStatus Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef DTMFStatus As Integer) As Integer
-	Public Declare Function Set_MFSymbol Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal Symb As String, ByVal Level1 As Single, ByVal Level2 As Single, ByVal Freq1 As Single, ByRef Freq2 As Single, ByVal ontime As Single) As Integer
+	Public Declare Function Set_MFSymbol Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal Symb As String, ByVal Level1 As Single, ByVal Level2 As Single, ByVal Freq1 As Single, ByVal Freq2 As Single, ByVal ontime As Single) As Integer
 	Public Declare Function Set_MFOffTime Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal offtime As Single) As Integer
 	Public Declare Function Stop_MF Lib "Ai7280drv.dll" (ByVal deviceid As Integer) As Integer
 	Public Declare Function Send_MF Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal Symb As String, ByVal Wait As Integer) As Integer
