@@ -59,8 +59,8 @@ Module Module1
     End Enum
 
     ''' <summary>
-    ''' The values run from 0 to 9 with no gaps. The enum is Integer but CID_Send takes its
-    ''' SignalType as Long, so the value widens implicitly when passed.
+    ''' The values run from 0 to 9 with no gaps. The enum is Integer, and CID_Send takes its
+    ''' SignalType as Integer, so the value passes unchanged.
     ''' </summary>
     Public Enum e_SigType As Integer
 
@@ -80,7 +80,7 @@ Module Module1
     End Enum
 
     ''' <summary>
-    ''' These three values are meant for CID_Set_MessageParity, which takes a Long. Values outside 0
+    ''' These three values are meant for CID_Set_MessageParity, which takes an Integer. Values outside 0
     ''' to 2 are not members.
     ''' </summary>
     Public Enum e_MsgParity As Integer
@@ -119,7 +119,7 @@ Module Module1
     'This enumeration indicates the type of variable being queried.
     Private Enum e_VariableType
         ''' <summary>
-        ''' This value is passed as the VariableType argument (a Long) of the script and global
+        ''' This value is passed as the VariableType argument (an Integer) of the script and global
         ''' program variable calls.
         ''' </summary>
         Data_Pool = 0
@@ -128,67 +128,67 @@ Module Module1
     End Enum
 
     'Basics
-    Public Declare Function Open_Device Lib "Ai7280drv.dll" (ByRef deviceid As Long, ByVal PortNumber As Long, ByVal serial As String) As Long
+    Public Declare Function Open_Device Lib "Ai7280drv.dll" (ByRef deviceid As Integer, ByVal PortNumber As Integer, ByVal serial As String) As Integer
     ''' <summary>
     ''' Unlike almost every other call, the id is passed ByRef, so the DLL may write back into the
     ''' caller's variable. Read the variable again after closing rather than reusing a cached copy.
     ''' </summary>
-    Public Declare Function Close_Device Lib "Ai7280drv.dll" (ByRef deviceid As Long) As Long
+    Public Declare Function Close_Device Lib "Ai7280drv.dll" (ByRef deviceid As Integer) As Integer
     ''' <summary>
     ''' This call takes no device id.
     ''' </summary>
-    Public Declare Function Get_DLLVer Lib "Ai7280drv.dll" (ByRef DLLMajor As Long, ByRef DLLMinor As Long) As Long
+    Public Declare Function Get_DLLVer Lib "Ai7280drv.dll" (ByRef DLLMajor As Integer, ByRef DLLMinor As Integer) As Integer
     ''' <summary>
     ''' The four strings are passed ByVal and marshalled as ANSI. The caller supplies a string for
     ''' each of the four text fields.
     ''' </summary>
-    Public Declare Function Get_DeviceVer Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal SoftVersion As String, ByVal HardVersion As String, ByVal serial As String, ByVal UnitID As String) As Long
+    Public Declare Function Get_DeviceVer Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal SoftVersion As String, ByVal HardVersion As String, ByVal serial As String, ByVal UnitID As String) As Integer
     ''' <summary>
     ''' This call takes no device id.
     ''' </summary>
-    Public Declare Function Get_NumUSBDevices Lib "Ai7280drv.dll" (ByRef NumDevices As Long) As Long
+    Public Declare Function Get_NumUSBDevices Lib "Ai7280drv.dll" (ByRef NumDevices As Integer) As Integer
     ''' <summary>
     ''' This call takes devicenum, not the deviceid that Open_Device produces. The two parameters
     ''' are named differently and must not be mixed up.
     ''' </summary>
-    Public Declare Function Get_USBSerial Lib "Ai7280drv.dll" (ByVal devicenum As Long, ByVal serial As String) As Long
-    Public Declare Function Get_ErrorDesc Lib "Ai7280drv.dll" (ByVal ErrorCode As Long, ByVal Description As String) As Long
+    Public Declare Function Get_USBSerial Lib "Ai7280drv.dll" (ByVal devicenum As Integer, ByVal serial As String) As Integer
+    Public Declare Function Get_ErrorDesc Lib "Ai7280drv.dll" (ByVal ErrorCode As Integer, ByVal Description As String) As Integer
     ''' <summary>
     ''' The time is a Single here, but Wait_For_HookState and the other Wait_For_ calls take their
-    ''' limits as Long.
+    ''' limits as whole numbers.
     ''' </summary>
-    Public Declare Function Set_Timer Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal Time As Single) As Long
-    Public Declare Function Get_Timer Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef Time As Single) As Long
+    Public Declare Function Set_Timer Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal Time As Single) As Integer
+    Public Declare Function Get_Timer Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef Time As Single) As Integer
     ''' <summary>
     ''' This call takes no device id.
     ''' </summary>
-    Public Declare Function Waitms Lib "Ai7280drv.dll" (ByVal Msec As Long) As Long
-    Public Declare Function Get_Error Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef ErrorCode As Long) As Long
+    Public Declare Function Waitms Lib "Ai7280drv.dll" (ByVal Msec As Integer) As Integer
+    Public Declare Function Get_Error Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef ErrorCode As Integer) As Integer
 
     'Telephone Interface
-    Public Declare Function Set_TelIntFeed Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal Voltage As Single, ByVal Current As Single, ByVal IsVoltFeedMode As Long) As Long
-    Public Declare Function Set_TelIntImped Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal impedance As Long, ByVal Balance As Long) As Long
-    Public Declare Function Set_TelIntPolarity Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal IsReversed As Long) As Long
-    Public Declare Function Set_TelIntDisconnect Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal Disconnect As Long) As Long
-    Public Declare Function Set_TelIntMeasPoint Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal measpoint As Long, ByVal measrange As Long, ByVal dcspeed As Long) As Long
+    Public Declare Function Set_TelIntFeed Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal Voltage As Single, ByVal Current As Single, ByVal IsVoltFeedMode As Integer) As Integer
+    Public Declare Function Set_TelIntImped Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal impedance As Integer, ByVal Balance As Integer) As Integer
+    Public Declare Function Set_TelIntPolarity Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal IsReversed As Integer) As Integer
+    Public Declare Function Set_TelIntDisconnect Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal Disconnect As Integer) As Integer
+    Public Declare Function Set_TelIntMeasPoint Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal measpoint As Integer, ByVal measrange As Integer, ByVal dcspeed As Integer) As Integer
     ''' <summary>
-    ''' Both results come back through ByRef Long variables. The function's own return value is
+    ''' Both results come back through ByRef Integer variables. The function's own return value is
     ''' separate from the hook state.
     ''' </summary>
-    Public Declare Function Get_TelIntHookStatus Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef OffHook As Long, ByRef IsUnbalanced As Long) As Long
-    Public Declare Function Ramp_TelIntVoltage Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal DestVoltage As Single, ByVal RampRate As Single, ByVal Wait As Long) As Long
-    Public Declare Function Set_TelIntHookThreshold Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal hookthresh As Single) As Long
-    Public Declare Function Get_TimeStamps Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef onhooktime As Single, ByRef offhooktime As Single) As Long
-    Public Declare Function Set_OnHookTime Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal onhooktime As Single) As Long
-    Public Declare Function Set_OffHookTime Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal offhooktime As Single) As Long
-    Public Declare Function Get_TelIntLineVoltage Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef Voltage As Single) As Long
-    Public Declare Function Get_TelIntLoopCurrent Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef Current As Single) As Long
-    Public Declare Function Get_TelIntUnbalCurrent Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef UnbalCurrent As Single) As Long
+    Public Declare Function Get_TelIntHookStatus Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef OffHook As Integer, ByRef IsUnbalanced As Integer) As Integer
+    Public Declare Function Ramp_TelIntVoltage Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal DestVoltage As Single, ByVal RampRate As Single, ByVal Wait As Integer) As Integer
+    Public Declare Function Set_TelIntHookThreshold Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal hookthresh As Single) As Integer
+    Public Declare Function Get_TimeStamps Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef onhooktime As Single, ByRef offhooktime As Single) As Integer
+    Public Declare Function Set_OnHookTime Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal onhooktime As Single) As Integer
+    Public Declare Function Set_OffHookTime Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal offhooktime As Single) As Integer
+    Public Declare Function Get_TelIntLineVoltage Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef Voltage As Single) As Integer
+    Public Declare Function Get_TelIntLoopCurrent Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef Current As Single) As Integer
+    Public Declare Function Get_TelIntUnbalCurrent Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef UnbalCurrent As Single) As Integer
     ''' <summary>
-    ''' IsChanged is written through ByRef. MaxTime is a Long, unlike the Single times used by the
+    ''' IsChanged is written through ByRef. MaxTime is an Integer, unlike the Single times used by the
     ''' generators.
     ''' </summary>
-    Public Declare Function Wait_For_HookState Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal MaxTime As Long, ByVal ExpectedHookState As Long, ByRef IsChanged As Long) As Long
+    Public Declare Function Wait_For_HookState Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal MaxTime As Integer, ByVal ExpectedHookState As Integer, ByRef IsChanged As Integer) As Integer
 
     'Metering and Extended Audio Functions
     Public Declare Function Set_MeterSource Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal source As Long) As Long
@@ -313,15 +313,15 @@ Module Module1
     Public Declare Function Stop_FSKDecoder Lib "Ai7280drv.dll" (ByVal deviceid As Long) As Long
 
     'DTMF and Multi-Frequency Generators
-    Public Declare Function Set_DTMF Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal LoLevel As Single, ByVal HiLevel As Single, ByVal FreqAdjust As Single, ByVal ontime As Single, ByVal offtime As Single) As Long
-    Public Declare Function Send_DTMF Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal Symb As String, ByVal Wait As Long) As Long
-    Public Declare Function Stop_DTMF Lib "Ai7280drv.dll" (ByVal deviceid As Long) As Long
-    Public Declare Function Get_DTMFStatus Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef DTMFStatus As Long) As Long
-    Public Declare Function Set_MFSymbol Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal Symb As String, ByVal Level1 As Single, ByVal Level2 As Single, ByVal Freq1 As Single, ByRef Freq2 As Single, ByVal ontime As Single) As Long
-    Public Declare Function Set_MFOffTime Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal offtime As Single) As Long
-    Public Declare Function Stop_MF Lib "Ai7280drv.dll" (ByVal deviceid As Long) As Long
-    Public Declare Function Send_MF Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal Symb As String, ByVal Wait As Long) As Long
-    Public Declare Function Get_MFStatus Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef MFStatus As Long) As Long
+    Public Declare Function Set_DTMF Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal LoLevel As Single, ByVal HiLevel As Single, ByVal FreqAdjust As Single, ByVal ontime As Single, ByVal offtime As Single) As Integer
+    Public Declare Function Send_DTMF Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal Symb As String, ByVal Wait As Integer) As Integer
+    Public Declare Function Stop_DTMF Lib "Ai7280drv.dll" (ByVal deviceid As Integer) As Integer
+    Public Declare Function Get_DTMFStatus Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef DTMFStatus As Integer) As Integer
+    Public Declare Function Set_MFSymbol Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal Symb As String, ByVal Level1 As Single, ByVal Level2 As Single, ByVal Freq1 As Single, ByVal Freq2 As Single, ByVal ontime As Single) As Integer
+    Public Declare Function Set_MFOffTime Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal offtime As Single) As Integer
+    Public Declare Function Stop_MF Lib "Ai7280drv.dll" (ByVal deviceid As Integer) As Integer
+    Public Declare Function Send_MF Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal Symb As String, ByVal Wait As Integer) As Integer
+    Public Declare Function Get_MFStatus Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef MFStatus As Integer) As Integer
 
     'DTMF Detector
     Public Declare Function Set_DTMFDet Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal FreqToll As Single, ByVal MinLevel As Single) As Long
@@ -370,189 +370,189 @@ Module Module1
     Public Declare Function Load_UserWaveShape Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal NumSamples As Long, ByRef Samples As Single) As Long
 
     'Development and Text Script Commands.
-    Public Declare Function Send_TextCommand Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal Command As String, ByVal ExpectResponse As Long, ByVal Response As String) As Long
+    Public Declare Function Send_TextCommand Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal Command As String, ByVal ExpectResponse As Integer, ByVal Response As String) As Integer
     ''' <summary>
     ''' This call takes no device id.
     ''' </summary>
-    Public Declare Function Get_ScriptMemAvail Lib "Ai7280drv.dll" (ByRef TotalBytes As Long) As Long
+    Public Declare Function Get_ScriptMemAvail Lib "Ai7280drv.dll" (ByRef TotalBytes As Integer) As Integer
     ''' <summary>
     ''' This call takes no device id.
     ''' </summary>
-    Public Declare Function Get_FirstAvailGlobalReg Lib "Ai7280drv.dll" (ByRef FirstLocation As Long) As Long
-    Public Declare Function Run_UserScript Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal UserScript As String) As Long
+    Public Declare Function Get_FirstAvailGlobalReg Lib "Ai7280drv.dll" (ByRef FirstLocation As Integer) As Integer
+    Public Declare Function Run_UserScript Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal UserScript As String) As Integer
     ''' <summary>
     ''' Action takes the e_ScriptAction numbers: 0 stop, 1 halt, 2 resume, 3 single. The enum itself
     ''' is Private to this module.
     ''' </summary>
-    Public Declare Function Control_Script Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal Action As Long) As Long
+    Public Declare Function Control_Script Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal Action As Integer) As Integer
     ''' <summary>
     ''' ScriptStatus comes back as an e_ScriptStatus number (0 to 4), which is not an e_ScriptAction
     ''' value.
     ''' </summary>
-    Public Declare Function Get_ScriptStatus Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef ScriptStatus As Long) As Long
-    Public Declare Function Get_ScriptVariable Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal VarNum As Long, ByVal VariableType As Long, ByVal IsString As Long, ByVal Value As String) As Long
-    Public Declare Function Put_ScriptVariable Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal VarNum As Long, ByVal VariableType As Long, ByVal IsString As Long, ByVal Value As String) As Long
+    Public Declare Function Get_ScriptStatus Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef ScriptStatus As Integer) As Integer
+    Public Declare Function Get_ScriptVariable Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal VarNum As Integer, ByVal VariableType As Integer, ByVal IsString As Integer, ByVal Value As String) As Integer
+    Public Declare Function Put_ScriptVariable Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal VarNum As Integer, ByVal VariableType As Integer, ByVal IsString As Integer, ByVal Value As String) As Integer
     ''' <summary>
-    ''' VTP is passed as a plain Long, and the global program calls below take the same VTP
+    ''' VTP is passed as a plain Integer, and the global program calls below take the same VTP
     ''' argument.
     ''' </summary>
-    Public Declare Function Run_GlobalProgram Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal VTP As Long, ByVal UserScript As String) As Long
-    Public Declare Function Run_GlobalFlashProgram Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal VTP As Long, ByVal ProgramNum As Long) As Long
-    Public Declare Function Halt_GlobalProgram Lib "Ai7280drv.dll" (ByVal deviceid As Long) As Long
-    Public Declare Function Get_GlobalProgramStatus Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal VTP As Long, ByRef ScriptStatus As Long) As Long
-    Public Declare Function Get_GlobalProgramVariable Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal VTP As Long, ByVal VarNum As Long, ByVal VariableType As Long, ByVal IsString As Long, ByVal Value As String) As Long
-    Public Declare Function Put_GlobalProgramVariable Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal VTP As Long, ByVal VarNum As Long, ByVal VariableType As Long, ByVal IsString As Long, ByVal Value As String) As Long
+    Public Declare Function Run_GlobalProgram Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal VTP As Integer, ByVal UserScript As String) As Integer
+    Public Declare Function Run_GlobalFlashProgram Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal VTP As Integer, ByVal ProgramNum As Integer) As Integer
+    Public Declare Function Halt_GlobalProgram Lib "Ai7280drv.dll" (ByVal deviceid As Integer) As Integer
+    Public Declare Function Get_GlobalProgramStatus Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal VTP As Integer, ByRef ScriptStatus As Integer) As Integer
+    Public Declare Function Get_GlobalProgramVariable Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal VTP As Integer, ByVal VarNum As Integer, ByVal VariableType As Integer, ByVal IsString As Integer, ByVal Value As String) As Integer
+    Public Declare Function Put_GlobalProgramVariable Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal VTP As Integer, ByVal VarNum As Integer, ByVal VariableType As Integer, ByVal IsString As Integer, ByVal Value As String) As Integer
 
     'Short Message Service Functions
-    Public Declare Function SMS_Reset_Timer Lib "Ai7280drv.dll" (ByVal deviceid As Long) As Long
+    Public Declare Function SMS_Reset_Timer Lib "Ai7280drv.dll" (ByVal deviceid As Integer) As Integer
     ''' <summary>
     ''' SMS_Set_FSK, SMS_Set_TXMessageFormat, SMS_Set_RXProtocol and the SMS TX message calls take
     ''' no device id. A device is named only from SMS_Send and the receive calls onward.
     ''' </summary>
-    Public Declare Function SMS_Set_FSK Lib "Ai7280drv.dll" (ByVal MarkLevel As Single, ByVal MarkFreq As Single, ByVal SpaceLevel As Single, ByVal SpaceFreq As Single, ByVal FSKBaud As Single) As Long
-    Public Declare Function SMS_Set_TXMessageFormat Lib "Ai7280drv.dll" (ByVal CSBits As Long, ByVal MarkBits As Long, ByVal MarkOutBits As Long, ByVal StopBits As Long) As Long
-    Public Declare Function SMS_Set_RXProtocol Lib "Ai7280drv.dll" (ByVal Protocol As Long) As Long
+    Public Declare Function SMS_Set_FSK Lib "Ai7280drv.dll" (ByVal MarkLevel As Single, ByVal MarkFreq As Single, ByVal SpaceLevel As Single, ByVal SpaceFreq As Single, ByVal FSKBaud As Single) As Integer
+    Public Declare Function SMS_Set_TXMessageFormat Lib "Ai7280drv.dll" (ByVal CSBits As Integer, ByVal MarkBits As Integer, ByVal MarkOutBits As Integer, ByVal StopBits As Integer) As Integer
+    Public Declare Function SMS_Set_RXProtocol Lib "Ai7280drv.dll" (ByVal Protocol As Integer) As Integer
     ''' <summary>
     ''' TLData receives one Byte by reference. Pass the first element of a Byte array holding
     ''' NumTLBytes bytes.
     ''' </summary>
-    Public Declare Function SMS_Set_TXMessage Lib "Ai7280drv.dll" (ByVal DLLMsgType As Long, ByRef TLData As Byte, ByVal NumTLBytes As Long) As Long
-    Public Declare Function SMS_Get_NumTXMessageBytes Lib "Ai7280drv.dll" (ByRef NumBytes As Long) As Long
+    Public Declare Function SMS_Set_TXMessage Lib "Ai7280drv.dll" (ByVal DLLMsgType As Integer, ByRef TLData As Byte, ByVal NumTLBytes As Integer) As Integer
+    Public Declare Function SMS_Get_NumTXMessageBytes Lib "Ai7280drv.dll" (ByRef NumBytes As Integer) As Integer
     ''' <summary>
     ''' Index reads one byte of the message, and SMS_Get_NumTXMessageBytes gives how many bytes
     ''' there are.
     ''' </summary>
-    Public Declare Function SMS_Get_TXMessageByte Lib "Ai7280drv.dll" (ByVal Index As Long, ByRef ByteValue As Long) As Long
-    Public Declare Function SMS_Set_TXMessageByte Lib "Ai7280drv.dll" (ByVal Index As Long, ByVal Value As Long) As Long
-    Public Declare Function SMS_Get_TXDLLXSum Lib "Ai7280drv.dll" (ByRef XSum As Long) As Long
-    Public Declare Function SMS_Set_TXDLLXSum Lib "Ai7280drv.dll" (ByVal XSum As Long) As Long
-    Public Declare Function SMS_Send Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal RelativeTimeDelay As Single, ByVal Wait As Long) As Long
-    Public Declare Function SMS_Set_MinFSKLevel Lib "Ai7280drv.dll" (ByVal MinFSKLevel As Single) As Long
-    Public Declare Function SMS_Get_RXStatus Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef IsActive As Long, ByRef MsgReceived As Long, ByRef TimedOut As Long) As Long
-    Public Declare Function SMS_Receive Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal RXTimeout As Single, ByVal Wait As Long, ByRef MsgReceived As Long, ByRef TimedOut As Long) As Long
-    Public Declare Function SMS_Stop_Receive Lib "Ai7280drv.dll" (ByVal deviceid As Long) As Long
-    Public Declare Function SMS_Get_RXMessageInfo Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef CSDetected As Long, ByRef TotalBytes As Long, ByRef NumTLDataBytes As Long, ByRef FSKLevel As Single, ByRef StartTime As Single, ByRef StopTime As Single) As Long
+    Public Declare Function SMS_Get_TXMessageByte Lib "Ai7280drv.dll" (ByVal Index As Integer, ByRef ByteValue As Integer) As Integer
+    Public Declare Function SMS_Set_TXMessageByte Lib "Ai7280drv.dll" (ByVal Index As Integer, ByVal Value As Integer) As Integer
+    Public Declare Function SMS_Get_TXDLLXSum Lib "Ai7280drv.dll" (ByRef XSum As Integer) As Integer
+    Public Declare Function SMS_Set_TXDLLXSum Lib "Ai7280drv.dll" (ByVal XSum As Integer) As Integer
+    Public Declare Function SMS_Send Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal RelativeTimeDelay As Single, ByVal Wait As Integer) As Integer
+    Public Declare Function SMS_Set_MinFSKLevel Lib "Ai7280drv.dll" (ByVal MinFSKLevel As Single) As Integer
+    Public Declare Function SMS_Get_RXStatus Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef IsActive As Integer, ByRef MsgReceived As Integer, ByRef TimedOut As Integer) As Integer
+    Public Declare Function SMS_Receive Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal RXTimeout As Single, ByVal Wait As Integer, ByRef MsgReceived As Integer, ByRef TimedOut As Integer) As Integer
+    Public Declare Function SMS_Stop_Receive Lib "Ai7280drv.dll" (ByVal deviceid As Integer) As Integer
+    Public Declare Function SMS_Get_RXMessageInfo Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef CSDetected As Integer, ByRef TotalBytes As Integer, ByRef NumTLDataBytes As Integer, ByRef FSKLevel As Single, ByRef StartTime As Single, ByRef StopTime As Single) As Integer
     ''' <summary>
     ''' BytesCopied is Optional. When it is omitted, VB passes a temporary holding 0 and the count
     ''' is discarded. TLBytes must be the first element of a Byte array with room for BytesToCopy
     ''' bytes.
     ''' </summary>
-    Public Declare Function SMS_Get_RXData Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef DLLMsgType As Long, ByRef DLLMsgLength As Long, ByRef DLLXSum As Long, ByRef XSumOK As Long, ByRef NumFrameErrs As Long, ByRef TLBytes As Byte, ByVal BytesToCopy As Long, Optional ByRef BytesCopied As Long = 0) As Long
+    Public Declare Function SMS_Get_RXData Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef DLLMsgType As Integer, ByRef DLLMsgLength As Integer, ByRef DLLXSum As Integer, ByRef XSumOK As Integer, ByRef NumFrameErrs As Integer, ByRef TLBytes As Byte, ByVal BytesToCopy As Integer, Optional ByRef BytesCopied As Integer = 0) As Integer
     ''' <summary>
     ''' ByteValues is the first element of a Byte array of at least NumBytesToCopy bytes, and
     ''' BytesCopied reports how many were filled.
     ''' </summary>
-    Public Declare Function SMS_Get_RXAllBytes Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef ByteValues As Byte, ByVal NumBytesToCopy As Long, ByRef BytesCopied As Long) As Long
+    Public Declare Function SMS_Get_RXAllBytes Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef ByteValues As Byte, ByVal NumBytesToCopy As Integer, ByRef BytesCopied As Integer) As Integer
     ''' <summary>
     ''' This follows the same array rule as SMS_Get_RXAllBytes.
     ''' </summary>
-    Public Declare Function SMS_Get_RXByteStatus Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef ByteStats As Byte, ByVal NumBytesToCopy As Long, ByRef BytesCopied As Long) As Long
+    Public Declare Function SMS_Get_RXByteStatus Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef ByteStats As Byte, ByVal NumBytesToCopy As Integer, ByRef BytesCopied As Integer) As Integer
 
 '************************************************************************************************************************
 '*											C.I.D. Specific Functions											   		*
 '************************************************************************************************************************
 
-    Public Declare Function CID_Set_FSK Lib "Ai7280drv.dll" (ByVal MarkLevel As Single, ByVal MarkFreq As Single, ByVal SpaceLevel As Single, ByVal SpaceFreq As Single, ByVal FSKBaud As Single) As Long
+    Public Declare Function CID_Set_FSK Lib "Ai7280drv.dll" (ByVal MarkLevel As Single, ByVal MarkFreq As Single, ByVal SpaceLevel As Single, ByVal SpaceFreq As Single, ByVal FSKBaud As Single) As Integer
     ''' <summary>
     ''' CID_Set_FSK and these CID setup calls take no device id. The device is named only at
     ''' CID_LoadFSKData or CID_Send.
     ''' </summary>
-    Public Declare Function CID_Set_DTAS Lib "Ai7280drv.dll" (ByVal Freq1 As Single, ByVal Freq2 As Single, ByVal Level1 As Single, ByVal Level2 As Single, ByVal ontime As Single) As Long
-    Public Declare Function CID_Set_RPAS Lib "Ai7280drv.dll" (ByVal freq As Single, ByVal level As Single, ByVal DC As Single, ByVal ontime As Single, ByVal WaveShape As Long, ByVal StartPhase As Single) As Long
-    Public Declare Function CID_Set_Ring Lib "Ai7280drv.dll" (ByVal freq As Single, ByVal level As Single, ByVal DC As Single, ByVal WaveShape As Long, ByVal StartPhase As Single) As Long
-    Public Declare Function CID_Set_RingCadence Lib "Ai7280drv.dll" (ByVal NumPulses As Long, ByVal OnTime1 As Single, ByVal OffTime1 As Single, ByVal OnTime2 As Single, ByVal OffTime2 As Single, ByVal OnTime3 As Single, ByVal OffTime3 As Single) As Long
+    Public Declare Function CID_Set_DTAS Lib "Ai7280drv.dll" (ByVal Freq1 As Single, ByVal Freq2 As Single, ByVal Level1 As Single, ByVal Level2 As Single, ByVal ontime As Single) As Integer
+    Public Declare Function CID_Set_RPAS Lib "Ai7280drv.dll" (ByVal freq As Single, ByVal level As Single, ByVal DC As Single, ByVal ontime As Single, ByVal WaveShape As Integer, ByVal StartPhase As Single) As Integer
+    Public Declare Function CID_Set_Ring Lib "Ai7280drv.dll" (ByVal freq As Single, ByVal level As Single, ByVal DC As Single, ByVal WaveShape As Integer, ByVal StartPhase As Single) As Integer
+    Public Declare Function CID_Set_RingCadence Lib "Ai7280drv.dll" (ByVal NumPulses As Integer, ByVal OnTime1 As Single, ByVal OffTime1 As Single, ByVal OnTime2 As Single, ByVal OffTime2 As Single, ByVal OnTime3 As Single, ByVal OffTime3 As Single) As Integer
     ''' <summary>
-    ''' NumRings is a Long count. The ring and cadence levels and times above are Single.
+    ''' NumRings is an Integer count. The ring and cadence levels and times above are Single.
     ''' </summary>
-    Public Declare Function CID_Set_NumRings Lib "Ai7280drv.dll" (ByVal NumRings As Long) As Long
-    Public Declare Function CID_Set_DTMF Lib "Ai7280drv.dll" (ByVal RowLevel As Single, ByVal ColumnLevel As Single, ByVal ontime As Single, ByVal offtime As Single, ByVal FreqOffSet As Single) As Long
-    Public Declare Function CID_Set_MessageFormat Lib "Ai7280drv.dll" (ByVal CSBits As Long, ByVal MarkBits As Long, ByVal MarkOutBits As Long, ByVal StopBits As Long) As Long
-    Public Declare Function CID_Set_MessageParity Lib "Ai7280drv.dll" (ByVal MsgParity As Long) As Long
+    Public Declare Function CID_Set_NumRings Lib "Ai7280drv.dll" (ByVal NumRings As Integer) As Integer
+    Public Declare Function CID_Set_DTMF Lib "Ai7280drv.dll" (ByVal RowLevel As Single, ByVal ColumnLevel As Single, ByVal ontime As Single, ByVal offtime As Single, ByVal FreqOffSet As Single) As Integer
+    Public Declare Function CID_Set_MessageFormat Lib "Ai7280drv.dll" (ByVal CSBits As Integer, ByVal MarkBits As Integer, ByVal MarkOutBits As Integer, ByVal StopBits As Integer) As Integer
+    Public Declare Function CID_Set_MessageParity Lib "Ai7280drv.dll" (ByVal MsgParity As Integer) As Integer
     ''' <summary>
-    ''' The timing values are Singles named ms. They are not the Long MaxTime values used by the
+    ''' The timing values are Singles named ms. They are not the whole-number MaxTime values used by the
     ''' Wait_For_ calls.
     ''' </summary>
-    Public Declare Function CID_Set_TimingToRing Lib "Ai7280drv.dll" (ByVal ms As Single) As Long
-    Public Declare Function CID_Set_TimingToData Lib "Ai7280drv.dll" (ByVal ms As Single) As Long
-    Public Declare Function CID_Set_TimingToDTAS Lib "Ai7280drv.dll" (ByVal ms As Single) As Long
-    Public Declare Function CID_Set_TimingToLineReverse Lib "Ai7280drv.dll" (ByVal ms As Single) As Long
+    Public Declare Function CID_Set_TimingToRing Lib "Ai7280drv.dll" (ByVal ms As Single) As Integer
+    Public Declare Function CID_Set_TimingToData Lib "Ai7280drv.dll" (ByVal ms As Single) As Integer
+    Public Declare Function CID_Set_TimingToDTAS Lib "Ai7280drv.dll" (ByVal ms As Single) As Integer
+    Public Declare Function CID_Set_TimingToLineReverse Lib "Ai7280drv.dll" (ByVal ms As Single) As Integer
     ''' <summary>
-    ''' ACKTimeout is a Long, unlike the Single timing calls above. ACKDigits is an ANSI string.
+    ''' ACKTimeout is an Integer, unlike the Single timing calls above. ACKDigits is an ANSI string.
     ''' </summary>
-    Public Declare Function CID_Set_ACKDetector Lib "Ai7280drv.dll" (ByVal ACKTimeout As Long, ByVal ACKDigits As String, ByVal MinLevel As Single, ByVal FreqTol As Single) As Long
-    Public Declare Function CID_Set_HookTimeout Lib "Ai7280drv.dll" (ByVal HookTimeout As Single) As Long
-    Public Declare Function CID_Set_OSI_Duration Lib "Ai7280drv.dll" (ByVal Duration As Single) As Long
+    Public Declare Function CID_Set_ACKDetector Lib "Ai7280drv.dll" (ByVal ACKTimeout As Integer, ByVal ACKDigits As String, ByVal MinLevel As Single, ByVal FreqTol As Single) As Integer
+    Public Declare Function CID_Set_HookTimeout Lib "Ai7280drv.dll" (ByVal HookTimeout As Single) As Integer
+    Public Declare Function CID_Set_OSI_Duration Lib "Ai7280drv.dll" (ByVal Duration As Single) As Integer
     ''' <summary>
     ''' This call takes no arguments and no device id.
     ''' </summary>
-    Public Declare Function CID_ClearMessage Lib "Ai7280drv.dll" () As Long
+    Public Declare Function CID_ClearMessage Lib "Ai7280drv.dll" () As Integer
 
     ''' <summary>
     ''' DayTime and CallingNumber are ANSI strings passed ByVal.
     ''' </summary>
-    Public Declare Function CID_SDMF_Number Lib "Ai7280drv.dll" (ByVal DayTime As String, ByVal CallingNumber As String) As Long
-    Public Declare Function CID_SDMF_Absence Lib "Ai7280drv.dll" (ByVal DayTime As String, ByVal Reason As String) As Long
-    Public Declare Function CID_SDMF_VMWI Lib "Ai7280drv.dll" (ByVal Activate As Long) As Long
+    Public Declare Function CID_SDMF_Number Lib "Ai7280drv.dll" (ByVal DayTime As String, ByVal CallingNumber As String) As Integer
+    Public Declare Function CID_SDMF_Absence Lib "Ai7280drv.dll" (ByVal DayTime As String, ByVal Reason As String) As Integer
+    Public Declare Function CID_SDMF_VMWI Lib "Ai7280drv.dll" (ByVal Activate As Integer) As Integer
 
     ''' <summary>
-    ''' MessageType is a Long. An e_CID_MType value widens to it implicitly.
+    ''' MessageType is an Integer, as is an e_CID_MType value.
     ''' </summary>
-    Public Declare Function CID_MDMF_Set_MessageType Lib "Ai7280drv.dll" (ByVal MessageType As Long) As Long
+    Public Declare Function CID_MDMF_Set_MessageType Lib "Ai7280drv.dll" (ByVal MessageType As Integer) As Integer
     ''' <summary>
     ''' Contents receives one Byte by reference. Pass the first element of a Byte array holding
     ''' NumBytes bytes. ParamType takes an e_MDMF_Param value.
     ''' </summary>
-    Public Declare Function CID_MDMF_Add_Parameter Lib "Ai7280drv.dll" (ByVal ParamType As Long, ByRef Contents As Byte, ByVal NumBytes As Long) As Long
-    Public Declare Function CID_MDMF_Add_DateTime Lib "Ai7280drv.dll" (ByVal DateTime As String) As Long
-    Public Declare Function CID_MDMF_Add_CallingNum Lib "Ai7280drv.dll" (ByVal LineIdent As String) As Long
-    Public Declare Function CID_MDMF_Add_NumAbsence Lib "Ai7280drv.dll" (ByVal Reason As String) As Long
-    Public Declare Function CID_MDMF_Add_CallingName Lib "Ai7280drv.dll" (ByVal CallingName As String) As Long
-    Public Declare Function CID_MDMF_Add_NameAbsence Lib "Ai7280drv.dll" (ByVal Reason As String) As Long
-    Public Declare Function CID_MDMF_Add_VisualInd Lib "Ai7280drv.dll" (ByVal Activate As Long) As Long
+    Public Declare Function CID_MDMF_Add_Parameter Lib "Ai7280drv.dll" (ByVal ParamType As Integer, ByRef Contents As Byte, ByVal NumBytes As Integer) As Integer
+    Public Declare Function CID_MDMF_Add_DateTime Lib "Ai7280drv.dll" (ByVal DateTime As String) As Integer
+    Public Declare Function CID_MDMF_Add_CallingNum Lib "Ai7280drv.dll" (ByVal LineIdent As String) As Integer
+    Public Declare Function CID_MDMF_Add_NumAbsence Lib "Ai7280drv.dll" (ByVal Reason As String) As Integer
+    Public Declare Function CID_MDMF_Add_CallingName Lib "Ai7280drv.dll" (ByVal CallingName As String) As Integer
+    Public Declare Function CID_MDMF_Add_NameAbsence Lib "Ai7280drv.dll" (ByVal Reason As String) As Integer
+    Public Declare Function CID_MDMF_Add_VisualInd Lib "Ai7280drv.dll" (ByVal Activate As Integer) As Integer
 
     ''' <summary>
     ''' This is the first CID call that takes a device id. The setup and message calls before it
     ''' name none.
     ''' </summary>
-    Public Declare Function CID_LoadFSKData Lib "Ai7280drv.dll" (ByVal deviceid As Long) As Long
+    Public Declare Function CID_LoadFSKData Lib "Ai7280drv.dll" (ByVal deviceid As Integer) As Integer
     ''' <summary>
     ''' SignalType takes an e_SigType value. DataSent is Optional, and when it is omitted VB passes
     ''' a temporary holding 0 whose result is lost.
     ''' </summary>
-    Public Declare Function CID_Send Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal SignalType As Long, Optional ByRef DataSent As Long = 0) As Long
+    Public Declare Function CID_Send Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal SignalType As Integer, Optional ByRef DataSent As Integer = 0) As Integer
     ''' <summary>
     ''' This call takes no device id. DetectedDigit is an ANSI string passed ByVal, and the six
     ''' measurements are returned ByRef.
     ''' </summary>
-    Public Declare Function CID_Get_ACK_Info Lib "Ai7280drv.dll" (ByVal DetectedDigit As String, ByRef RowFreq As Single, ByRef ColumnFreq As Single, ByRef RowLevel As Single, ByRef ColumnLevel As Single, ByRef StartTime As Single, ByRef StopTime As Single) As Long
+    Public Declare Function CID_Get_ACK_Info Lib "Ai7280drv.dll" (ByVal DetectedDigit As String, ByRef RowFreq As Single, ByRef ColumnFreq As Single, ByRef RowLevel As Single, ByRef ColumnLevel As Single, ByRef StartTime As Single, ByRef StopTime As Single) As Integer
 
-    Public Declare Function CID_Get_NumMessageBytes Lib "Ai7280drv.dll" (ByRef NumBytes As Long) As Long
+    Public Declare Function CID_Get_NumMessageBytes Lib "Ai7280drv.dll" (ByRef NumBytes As Integer) As Integer
     ''' <summary>
     ''' Index selects one message byte, and CID_Get_NumMessageBytes gives how many there are.
     ''' </summary>
-    Public Declare Function CID_Get_MessageByte Lib "Ai7280drv.dll" (ByVal Index As Long, ByRef Value As Long) As Long
-    Public Declare Function CID_Set_MessageByte Lib "Ai7280drv.dll" (ByVal Index As Long, ByVal Value As Long) As Long
-    Public Declare Function CID_Get_CheckSum Lib "Ai7280drv.dll" (ByRef Value As Long) As Long
-    Public Declare Function CID_Set_CheckSum Lib "Ai7280drv.dll" (ByVal Value As Long) As Long
+    Public Declare Function CID_Get_MessageByte Lib "Ai7280drv.dll" (ByVal Index As Integer, ByRef Value As Integer) As Integer
+    Public Declare Function CID_Set_MessageByte Lib "Ai7280drv.dll" (ByVal Index As Integer, ByVal Value As Integer) As Integer
+    Public Declare Function CID_Get_CheckSum Lib "Ai7280drv.dll" (ByRef Value As Integer) As Integer
+    Public Declare Function CID_Set_CheckSum Lib "Ai7280drv.dll" (ByVal Value As Integer) As Integer
 
-    Public Declare Function CID_DTMF_Set_StopCode Lib "Ai7280drv.dll" (ByVal StopCode As String) As Long
+    Public Declare Function CID_DTMF_Set_StopCode Lib "Ai7280drv.dll" (ByVal StopCode As String) As Integer
     ''' <summary>
     ''' StartCode and Param are ANSI strings passed ByVal.
     ''' </summary>
-    Public Declare Function CID_DTMF_AddParameter Lib "Ai7280drv.dll" (ByVal StartCode As String, ByVal Param As String) As Long
+    Public Declare Function CID_DTMF_AddParameter Lib "Ai7280drv.dll" (ByVal StartCode As String, ByVal Param As String) As Integer
 
     'Pulse Dialing
-    Public Declare Function Wait_For_PulseDial Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal MaxTime As Long, ByVal MaxBreakTime As Long, ByVal MaxMakeTime As Long, ByRef NumPulses As Long, ByRef StartTime As Single, ByRef StopTime As Single) As Long
+    Public Declare Function Wait_For_PulseDial Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal MaxTime As Integer, ByVal MaxBreakTime As Integer, ByVal MaxMakeTime As Integer, ByRef NumPulses As Integer, ByRef StartTime As Single, ByRef StopTime As Single) As Integer
     ''' <summary>
-    ''' All eight outputs are ByRef. NumPulses is a Long while the break and make times are Single.
+    ''' All eight outputs are ByRef. NumPulses is an Integer while the break and make times are Single.
     ''' </summary>
-    Public Declare Function Get_PulseDial_Stats Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByRef NumPulses As Long, ByRef AvgBreak As Single, ByRef MaxBreak As Single, ByRef MinBreak As Single, ByRef AvgMake As Single, ByRef MaxMake As Single, ByRef MinMake As Single) As Long
+    Public Declare Function Get_PulseDial_Stats Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByRef NumPulses As Integer, ByRef AvgBreak As Single, ByRef MaxBreak As Single, ByRef MinBreak As Single, ByRef AvgMake As Single, ByRef MaxMake As Single, ByRef MinMake As Single) As Integer
     ''' <summary>
-    ''' Duration is a Long here, while CID_Set_OSI_Duration takes a Single.
+    ''' Duration is an Integer here, while CID_Set_OSI_Duration takes a Single.
     ''' </summary>
-    Public Declare Function Create_OSI Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal Duration As Long) As Long
+    Public Declare Function Create_OSI Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal Duration As Integer) As Integer
     ''' <summary>
-    ''' MaxWait, MinDuration and MaxDuration are Longs. Detected and both times are returned ByRef.
+    ''' MaxWait, MinDuration and MaxDuration are Integers. Detected and both times are returned ByRef.
     ''' </summary>
-    Public Declare Function Wait_For_LineFlash Lib "Ai7280drv.dll" (ByVal deviceid As Long, ByVal MaxWait As Long, ByVal MinDuration As Long, ByVal MaxDuration As Long, ByRef Detected As Long, ByRef StartTime As Single, ByRef StopTime As Single) As Long
+    Public Declare Function Wait_For_LineFlash Lib "Ai7280drv.dll" (ByVal deviceid As Integer, ByVal MaxWait As Integer, ByVal MinDuration As Integer, ByVal MaxDuration As Integer, ByRef Detected As Integer, ByRef StartTime As Single, ByRef StopTime As Single) As Integer
 End Module

@@ -75,6 +75,16 @@ Public Class MainWindowTests
         Assert.Empty(File.ReadAllLines(LogFile))
     End Sub
 
+    ' Module1 declares the same driver calls: they take the id back as the window holds it.
+    <Fact>
+    Public Sub Connect_ThroughModule1_GivesTheDeviceIdAsTheWindowDoes()
+        Dim DeviceId As Long = -1
+        Assert.Equal(0L, Module1.Open_Device(DeviceId, 0, ""))
+        Assert.Equal(1L, DeviceId)
+        Assert.Equal(0L, Module1.Close_Device(DeviceId))
+        Assert.Equal({"Close_Device 1"}, Sent())
+    End Sub
+
     <Fact>
     Public Sub Disconnect_ClosesTheDeviceAndClearsUnitInfo()
         Connect()
