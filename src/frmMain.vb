@@ -54,7 +54,7 @@ vbErr:
         Dim sError As String
         Dim Version As String
         Dim HWVersion As String
-        Dim FPGAVersion As String
+        Dim SerialNumber As String
         Dim UnitID As String
 
         ' Val gives 0 for empty or non-numeric text.
@@ -74,19 +74,19 @@ vbErr:
         Else
             Version = Space(200)
             HWVersion = Space(200)
-            FPGAVersion = Space(200)
+            SerialNumber = Space(200)
             UnitID = Space(200)
 
             Me.txt_UnitInfo.Text = ""
-            err = AI7280DRV.Get_DeviceVer(mDeviceId, Version, HWVersion, FPGAVersion, UnitID)
+            err = AI7280DRV.Get_DeviceVer(mDeviceId, Version, HWVersion, SerialNumber, UnitID)
             If err <> 0 Then
                 MsgBox("Error [" & Format(err) & "] in Get_DeviceVer")
             Else
                 CleanString(Version)
                 CleanString(HWVersion)
-                CleanString(FPGAVersion)
+                CleanString(SerialNumber)
                 CleanString(UnitID)
-                Me.txt_UnitInfo.Text = "Serial Number: " & FPGAVersion & ControlChars.NewLine & _
+                Me.txt_UnitInfo.Text = "Serial Number: " & SerialNumber & ControlChars.NewLine & _
                 "Hardware Version: " & HWVersion & ControlChars.NewLine & _
                 "Software Version: " & Version & ControlChars.NewLine & _
                 "Unit ID:" & UnitID & ControlChars.NewLine
