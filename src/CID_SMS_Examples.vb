@@ -298,22 +298,22 @@ Module CID_SMS_Examples
     ' Function to set up the SMS Protocol and send a message.
     Function Execute_Standard_SMS_Sequence(ByVal deviceid As Long, ByVal DateTime As String, ByVal CallingNum As String) As Long
 
-        Dim ErrorCode As Long
-        Dim PhoneOffHook As Long
+        Dim TimedOut As Long
+        Dim MsgReceived As Long
         Dim FoundOffHook As Long
-        Dim MessageFormat As Long
-        Dim MessageType As Long
-        Dim MessageID As Long
-        Dim MsgLength As Long
-        Dim SiParam As Long
+        Dim CSDetected As Long
+        Dim NumTLDataBytes As Long
+        Dim DLLMsgLength As Long
+        Dim TotalBytes As Long
+        Dim DLLXSum As Long
         Dim Data() As Byte
-        Dim DataType As Long
-        Dim RxDataType As Long
-        Dim MoreDataFollows As Long
+        Dim DLLMsgType As Long
+        Dim XSumOK As Long
+        Dim NumFrameErrs As Long
 
-        Dim fFSKCenter As Single
-        Dim fFSKHigh As Single
-        Dim fFSKLow As Single
+        Dim FSKLevel As Single
+        Dim StartTime As Single
+        Dim StopTime As Single
 
         ' Our message
         Dim EstablishMessage() As Byte
@@ -376,33 +376,33 @@ Module CID_SMS_Examples
         End If
 
         ' Now receive some data (Do we get an Establish Message)
-        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Receive(deviceid, 5000, 1, PhoneOffHook, ErrorCode)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Receive(deviceid, 5000, 1, MsgReceived, TimedOut)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
-        If PhoneOffHook = 0 Then
+        If MsgReceived = 0 Then
             MsgBox("No Establish message received")
             Exit Function
         End If
 
         ' Info about the Data Message
-        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Get_RXMessageInfo(deviceid, MessageFormat, MsgLength, MessageType, fFSKCenter, fFSKHigh, fFSKLow)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Get_RXMessageInfo(deviceid, CSDetected, TotalBytes, NumTLDataBytes, FSKLevel, StartTime, StopTime)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
-        If MsgLength < 3 Then
+        If TotalBytes < 3 Then
             MsgBox("Fewer than three bytes in Establish message, aborting")
             Exit Function
         End If
 
         ' Set length of buffer so that us or the SMS_Get_RXData func doesn't cock up
-        If MessageType > 0 Then
-            ReDim Data(0 To MessageType - 1)
+        If NumTLDataBytes > 0 Then
+            ReDim Data(0 To NumTLDataBytes - 1)
         Else
             ReDim Data(0)
         End If
 
-        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Get_RXData(deviceid, DataType, MessageID, SiParam, RxDataType, MoreDataFollows, Data(0), MessageType, 0)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Get_RXData(deviceid, DLLMsgType, DLLMsgLength, DLLXSum, XSumOK, NumFrameErrs, Data(0), NumTLDataBytes, 0)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
-        If DataType <> &H93 Or RxDataType = 0 Or MoreDataFollows <> 0 Then
+        If DLLMsgType <> &H93 Or XSumOK = 0 Or NumFrameErrs <> 0 Then
             MsgBox("Invalid Establish Message, aborting")
             Exit Function
         End If
@@ -453,34 +453,34 @@ Module CID_SMS_Examples
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         ' Now receive some data (Do we get an ACK Message)
-        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Receive(deviceid, 5000, 1, PhoneOffHook, ErrorCode)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Receive(deviceid, 5000, 1, MsgReceived, TimedOut)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
-        If PhoneOffHook = 0 Then
+        If MsgReceived = 0 Then
             MsgBox("No ACK message received")
             Exit Function
         End If
 
         ' Info about the Data Message
-        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Get_RXMessageInfo(deviceid, MessageFormat, MsgLength, MessageType, fFSKCenter, fFSKHigh, fFSKLow)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Get_RXMessageInfo(deviceid, CSDetected, TotalBytes, NumTLDataBytes, FSKLevel, StartTime, StopTime)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
-        If MsgLength < 3 Then
+        If TotalBytes < 3 Then
             MsgBox("Fewer than three bytes in ACK message, aborting")
             Exit Function
         End If
 
         ' Set length of buffer so that us or the SMS_Get_RXData func doesn't cock up
-        If MessageType > 0 Then
-            ReDim Data(0 To MessageType - 1)
+        If NumTLDataBytes > 0 Then
+            ReDim Data(0 To NumTLDataBytes - 1)
         Else
             ReDim Data(0)
         End If
 
-        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Get_RXData(deviceid, DataType, MessageID, SiParam, RxDataType, MoreDataFollows, Data(0), MessageType)
+        Execute_Standard_SMS_Sequence = AI7280DRV.SMS_Get_RXData(deviceid, DLLMsgType, DLLMsgLength, DLLXSum, XSumOK, NumFrameErrs, Data(0), NumTLDataBytes)
         If Execute_Standard_SMS_Sequence <> 0 Then Exit Function
 
         ' See if we got an ACK back
-        If DataType <> &H95 Or RxDataType = 0 Or MoreDataFollows <> 0 Then
+        If DLLMsgType <> &H95 Or XSumOK = 0 Or NumFrameErrs <> 0 Then
             MsgBox("Invalid ACK Message, aborting")
             Exit Function
         End If
