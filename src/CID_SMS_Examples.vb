@@ -237,11 +237,11 @@ Module CID_SMS_Examples
         Dim ACKLevel1 As Single     ' Stores the level detected
         Dim ACKFreq2 As Single      ' As above, but 2nd freq
         Dim ACKLevel2 As Single
-        Dim BurstTime As Single
-        Dim SilenceTime As Single
+        Dim StartTime As Single
+        Dim StopTime As Single
         ACKKey = Space(1)
 
-        Send_MDMF_Absence = AI7280DRV.CID_Get_ACK_Info(ACKKey, ACKFreq1, ACKLevel1, ACKFreq2, ACKLevel2, BurstTime, SilenceTime)
+        Send_MDMF_Absence = AI7280DRV.CID_Get_ACK_Info(ACKKey, ACKFreq1, ACKFreq2, ACKLevel1, ACKLevel2, StartTime, StopTime)
         If Send_MDMF_Absence <> 0 Then Exit Function
 
         If Len(ACKKey) > 0 And ACKKey <> " " Then
